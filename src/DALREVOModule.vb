@@ -37,16 +37,18 @@ Module DALREVOModule
     Public Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Integer, ByVal wMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
     Public Declare Function tapiRequestMakeCall Lib "tapi32" (ByVal lpszdestaddress As String, ByVal lpszappname As String, ByVal lpszcalledparty As String, ByVal lpszcomment As String) As Long
     Public ViewDetails As String
-    Public cnn As New OleDbConnection
-    Public cmd As New OleDbCommand
-    Public adapt As New OleDbDataAdapter
-    Public conn As New OleDbConnection
+    ' Mono has no OleDb provider (its OleDb constructors and finalizers throw), so the OleDb
+    ' objects below are declared without New.
+    Public cnn As OleDbConnection
+    Public cmd As OleDbCommand
+    Public adapt As OleDbDataAdapter
+    Public conn As OleDbConnection
     Public WithEvents BS As New BindingSource
-    Public con As New OleDbConnection
+    Public con As OleDbConnection
     Public da As OleDbDataReader
     Public dbval As Integer
-    Public sel As New OleDbCommand
-    Public con1 As New OleDbConnection
+    Public sel As OleDbCommand
+    Public con1 As OleDbConnection
     Public strconn As String = ""
     Public Vflag As Boolean = False
     Public searchtype As String

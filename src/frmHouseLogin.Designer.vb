@@ -51,7 +51,7 @@ Partial Class frmHouseLogin
         Me.Label1.AutoSize = True
         Me.Label1.BackColor = System.Drawing.Color.Transparent
         Me.Label1.ForeColor = System.Drawing.Color.Black
-        Me.Label1.Location = New System.Drawing.Point(318, 15)
+        Me.Label1.Location = New System.Drawing.Point(310, 15)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(81, 19)
         Me.Label1.TabIndex = 43
@@ -62,7 +62,7 @@ Partial Class frmHouseLogin
         Me.Label2.AutoSize = True
         Me.Label2.BackColor = System.Drawing.Color.Transparent
         Me.Label2.ForeColor = System.Drawing.Color.Black
-        Me.Label2.Location = New System.Drawing.Point(326, 47)
+        Me.Label2.Location = New System.Drawing.Point(318, 47)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(73, 19)
         Me.Label2.TabIndex = 44
