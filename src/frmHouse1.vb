@@ -303,7 +303,7 @@ Public Class frmHouse1
 		DS1.Clear()
 		da1.Fill(DS1)
 		If DS1.Tables(0).Rows.Count > 0 Then
-			BS.Position() = Val(DS1.Tables(0).Rows(0).Item(0)) - 1
+			BS.Position() = BS.Find("A1", DS1.Tables(0).Rows(0).Item(0))
 		End If
 		da1.Dispose()
 		cons1.Close()

@@ -161,15 +161,15 @@ Public Class frmHouse2
         With cmd
             .CommandType = CommandType.Text
             .Connection = SqlConnection1
-            ' Each value is given as text and converted to the parameter type when the command
-            ' runs.
+            ' Each value but the two dates is given as text and converted to the parameter type when
+            ' the command runs; the dates go as the pickers' values, whatever the culture.
             .Parameters.Add("@B1", SqlDbType.Int).Value = TEXT1.Text.Trim
             .Parameters.Add("@B2", SqlDbType.NVarChar).Value = TEXT2.Text.Trim
             .Parameters.Add("@B3", SqlDbType.NVarChar).Value = TEXT3.Text.Trim
             .Parameters.Add("@B4", SqlDbType.NVarChar).Value = TEXT4.Text.Trim
             .Parameters.Add("@B5", SqlDbType.NVarChar).Value = TEXT5.Text.Trim
-            .Parameters.Add("@B6", SqlDbType.DateTime).Value = TEXT6.Text.Trim
-            .Parameters.Add("@B7", SqlDbType.DateTime).Value = TEXT7.Text.Trim
+            .Parameters.Add("@B6", SqlDbType.DateTime).Value = TEXT6.Value.Date
+            .Parameters.Add("@B7", SqlDbType.DateTime).Value = TEXT7.Value.Date
             .Parameters.Add("@B8", SqlDbType.NVarChar).Value = TEXT8.Text.Trim
             .Parameters.Add("@B9", SqlDbType.NVarChar).Value = TEXT9.Text.Trim
             .Parameters.Add("@B10", SqlDbType.NVarChar).Value = TEXT10.Text.Trim
@@ -245,8 +245,8 @@ Public Class frmHouse2
             .Parameters.Add("@B3", SqlDbType.NVarChar).Value = TEXT3.Text.Trim
             .Parameters.Add("@B4", SqlDbType.NVarChar).Value = TEXT4.Text.Trim
             .Parameters.Add("@B5", SqlDbType.NVarChar).Value = TEXT5.Text.Trim
-            .Parameters.Add("@B6", SqlDbType.DateTime).Value = TEXT6.Text.Trim
-            .Parameters.Add("@B7", SqlDbType.DateTime).Value = TEXT7.Text.Trim
+            .Parameters.Add("@B6", SqlDbType.DateTime).Value = TEXT6.Value.Date
+            .Parameters.Add("@B7", SqlDbType.DateTime).Value = TEXT7.Value.Date
             .Parameters.Add("@B8", SqlDbType.NVarChar).Value = TEXT8.Text.Trim
             .Parameters.Add("@B9", SqlDbType.NVarChar).Value = TEXT9.Text.Trim
             .Parameters.Add("@B10", SqlDbType.NVarChar).Value = TEXT10.Text.Trim
@@ -298,7 +298,7 @@ Public Class frmHouse2
         dataset.Clear()
         dataadapter.Fill(dataset)
         If dataset.Tables(0).Rows.Count > 0 Then
-            BS.Position = Val(dataset.Tables(0).Rows(0).Item(0)) - 1
+            BS.Position = BS.Find("B1", dataset.Tables(0).Rows(0).Item(0))
         End If
         dataadapter.Dispose()
         sqlconnection.Close()
