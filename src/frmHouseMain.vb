@@ -117,7 +117,7 @@ Public Class frmHouseMain
         On Error Resume Next
         Application.DoEvents()
 
-        Dim BACKUPTIME As Boolean = mykey.GetValue("BACKUPTIME", "NO")
+        Dim BACKUPTIME As String = mykey.GetValue("BACKUPTIME", "NO")
         Dim BACKUPCOMBO As String = mykey.GetValue("BACKUPCOMBO", "60")
         If BACKUPTIME = "YES" And k = BACKUPCOMBO Then
             Timer3.Enabled = True
@@ -174,7 +174,7 @@ Public Class frmHouseMain
         If SAVECON.State = ConnectionState.Open Then SAVECON.Close()
         SAVECON.Open()
 
-        COMSAVE.CommandText = "backup database GALVETRA to disk=@PATHFILE with init"
+        COMSAVE.CommandText = "backup database HOUSEDB to disk=@PATHFILE with init"
 
         ' The name has minute resolution on a 12-hour clock, so two backups in the same minute
         ' share one file. Format follows the thread culture, which Timer1 sets to ar-EG.
