@@ -35,8 +35,8 @@ Public Class MainWindowTests
         Dim main = OpenMain()
         main.CMENU6.PerformClick()
         Dim backup = Assert.Single(BackupFiles())
-        Assert.Equal(1, RowsIn(backup, "THOUSE1"))
-        Assert.Equal(1, RowsIn(backup, "USERS"))
+        Assert.Equal(1L, RowsIn(backup, "THOUSE1"))
+        Assert.Equal(1L, RowsIn(backup, "THOUSE2"))
         main.Hide()
     End Sub
 
@@ -55,7 +55,7 @@ Public Class MainWindowTests
         End Using
         Assert.Equal(0, Sql("SELECT * FROM THOUSE1").Rows.Count)
         Assert.Equal(0, Sql("SELECT * FROM THOUSE2").Rows.Count)
-        Assert.Equal(1, RowsIn(Assert.Single(BackupFiles()), "THOUSE2"))
+        Assert.Equal(1L, RowsIn(Assert.Single(BackupFiles()), "THOUSE2"))
         main.Hide()
     End Sub
 
