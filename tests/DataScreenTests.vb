@@ -66,7 +66,7 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
-    Public Sub DeleteAnsweredNoKeepsTheUser()
+    Public Sub DeleteAnsweredNoKeepsTheUserAndCancelShowsItAgain()
         Sql("DELETE FROM USERS WHERE USR1 > 1")
         Sql("INSERT INTO USERS (USR1, USR2, USR3, USR4, USR5, USR6, USR7, USR8, USR9) VALUES (2, @p0, @p0, @p0, 0, 0, 0, 0, 0)", "omar")
         Dim users = OpenUsers()
@@ -78,6 +78,9 @@ Public Class DataScreenTests
         Click(users.DELETEBUTTON, DialogResult.No, messages)
         Assert.Equal({"سبنم حذف السجل الحالى", "تم ايقاف عملية الحذف"}, messages)
         Assert.Equal(1, Sql("SELECT * FROM USERS WHERE USR1 = 2").Rows.Count)
+        users.TEXT2.Text = "changed"
+        Click(users.BUTTONCANCEL)
+        Assert.Equal("omar", users.TEXT2.Text)
         users.Hide()
     End Sub
 
