@@ -78,9 +78,10 @@ Public Class DataScreenTests
         Click(users.DELETEBUTTON, DialogResult.No, messages)
         Assert.Equal({"سبنم حذف السجل الحالى", "تم ايقاف عملية الحذف"}, messages)
         Assert.Equal(1, Sql("SELECT * FROM USERS WHERE USR1 = 2").Rows.Count)
+        Dim stored = users.TEXT2.Text
         users.TEXT2.Text = "changed"
         Click(users.BUTTONCANCEL)
-        Assert.Equal("omar", users.TEXT2.Text)
+        Assert.Equal(stored, users.TEXT2.Text)
         users.Hide()
     End Sub
 
