@@ -148,8 +148,8 @@ Module DALREVOModule
         'ATTACH SPECIFIED DATABASE WITH SERVER BUT THERE SHALL FILES FOR THAT DATABASE
         Dim r As Integer
 
+        Dim mycon2 As New SqlConnection("Data Source=" & My.Computer.Name & "\SQLEXPRESS;Initial Catalog=tempdb;Integrated Security=SSPI;")
         Try
-            Dim mycon2 As New SqlConnection("Data Source=" & My.Computer.Name & "\SQLEXPRESS;Initial Catalog=tempdb;Integrated Security=SSPI;")
             Dim cmd As New SqlCommand
             cmd.CommandType = CommandType.Text
             cmd.Connection = mycon2
@@ -167,6 +167,7 @@ Module DALREVOModule
             MessageBox.Show("تم انشاء اتصال  قاعدة البيانات 'HOUSEDB' بالسرفر ", "ATTCH DATABASE", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
 
         Catch ex As Exception
+            mycon2.Dispose()
             r = MessageBox.Show("فشل البرنامج فى انشاء اتصال  قاعدة البيانات 'HOUSEDB' بالسرفر", "ATTCH DATABASE", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
         End Try
 
@@ -295,6 +296,7 @@ Module DALREVOModule
                 ' caller reloads.
                 cmd.ExecuteNonQuery()
                 SqlConnection1.Close()
+                If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى حذف السجل", "حذف سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
             Else
                 MessageBox.Show("تم ايقاف عملية الحذف", "حذف سجل", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
                 Exit Sub
@@ -640,7 +642,7 @@ Module DALREVOModule
             If TypeOf ctl Is TextBox Or TypeOf ctl Is ComboBox Then
                 ctl.Text = ""
             End If
-            If gbx Is Nothing Then Exit Sub
+            If gbx Is Nothing Then Continue For
             For Each chk As CheckBox In gbx.Controls
                 If TypeOf chk Is CheckBox Then
                     chk.Checked = False

@@ -4,6 +4,7 @@ Public Class frmHouse1
 	Private WithEvents BS As New BindingSource
 	Private ds As New DataSet
 	Private rpt As New rptEgyHouse1
+	Private USERFOUND As Boolean
 
 	Private Sub frmHouse1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		' Every later step still runs if one fails. With no connection the table stays empty, and
@@ -151,6 +152,7 @@ Public Class frmHouse1
 		On Error Resume Next
 		n = BS.Count
 		SEARCHUSERS()
+		If USERFOUND Then Exit Sub
 		SAVERECORD()
 		frmHouse1_Load(sender, e)
 		BS.Position() = n + 1
@@ -159,7 +161,7 @@ Public Class frmHouse1
 
 	Private Sub SAVERECORD()
 		On Error Resume Next
-		' A1 must be whole-number text. Otherwise ExecuteNonQuery throws, the error is skipped and
+		' A1 must be whole-number text. Otherwise ExecuteNonQuery throws, the error is reported and
 		' no row is written.
 		Dim SQLSTRING As String = "INSERT INTO THOUSE1(A1, A2, A3, A4, A5, A6, A7, A8, A9, A10) VALUES     (@A1, @A2, @A3, @A4, @A5, @A6, @A7, @A8, @A9, @A10)"
 		Dim CMD2 As New SqlCommand
@@ -182,16 +184,17 @@ Public Class frmHouse1
 		SqlConnection1.Open()
 		CMD2.ExecuteNonQuery()
 		SqlConnection1.Close()
+		If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى حفظ السجل", "حفظ سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
 
 	End Sub
 
 	''' <summary>
-	''' Reports an owner name (A2) already stored in the table with an error message and moves focus
-	''' to TEXT2.
+	''' Reports an owner name (A2) already stored in the table with an error message, moves focus
+	''' to TEXT2 and sets USERFOUND, which stops the save.
 	''' </summary>
 	Private Sub SEARCHUSERS()
 		On Error Resume Next
-		Dim USERFOUND As Object
+		USERFOUND = False
 		Dim SQLSTRING16 As String = "SELECT A2  FROM THOUSE1 WHERE (THOUSE1.A2)=@A2"
 		Dim cons4 As SqlConnection = New SqlConnection(constring3)
 		Dim DS4 As New DataSet
@@ -263,14 +266,7 @@ Public Class frmHouse1
 		SqlConnection1.Open()
 		CMD8.ExecuteNonQuery()
 		SqlConnection1.Close()
-	End Sub
-
-	Private Sub TEXT1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TEXT1.KeyUp, TEXT2.KeyUp, TEXT3.KeyUp, TEXT4.KeyUp, TEXT5.KeyUp, TEXT6.KeyUp, TEXT7.KeyUp, TEXT8.KeyUp, TEXT9.KeyUp
-		On Error Resume Next
-		Select Case e.KeyCode
-			Case Keys.Enter
-				SendKeys.SendWait("{TAB}")
-		End Select
+		If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى تعديل السجل", "تعديل سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
 	End Sub
 
 	Private Sub DISPLAYTREEVIEW()
@@ -335,6 +331,8 @@ Public Class frmHouse1
 			For i17 = 1 To (DRE17.FieldCount - 1)
 				If IsDBNull(DRE17(i17)) = False Then
 					lvt.SubItems.Add(CStr(DRE17(i17)))
+				Else
+					lvt.SubItems.Add("")
 				End If
 			Next
 			ListView1.Items.Add(lvt)
@@ -344,7 +342,8 @@ Public Class frmHouse1
 
 	Private Sub ListView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.Click
 		On Error Resume Next
-		BS.Position = Val(ListView1.SelectedIndices(0).ToString)
+		' The list has no ORDER BY, so the row is found by its code, the last column.
+		BS.Position = BS.Find("A1", CInt(ListView1.SelectedItems(0).SubItems(9).Text))
 	End Sub
 
 	Private Sub PRINTBUTTON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PRINTBUTTON.Click

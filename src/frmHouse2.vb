@@ -12,6 +12,7 @@ Public Class frmHouse2
     ''' One report object is kept for the life of the form and used again on every print.
     ''' </summary>
     Private rpt As New rptEgyHouse2
+    Private found As Boolean
     Private Sub frmHouse2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any failing step here is skipped without a message, so a failed Open or Fill leaves an
         ' empty table and blank fields.
@@ -147,6 +148,7 @@ Public Class frmHouse2
         ' The row count is taken before the reload, which puts BS back at position 0.
         count = BS.Count
         SEARCHUSERS()
+        If found Then Exit Sub
         SAVERECORD()
         frmHouse2_Load(sender, e)
         ' A position past the end is clamped to the last row: with 10 rows before the save, 11
@@ -183,6 +185,7 @@ Public Class frmHouse2
         SqlConnection1.Open()
         cmd.ExecuteNonQuery()
         SqlConnection1.Close()
+        If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى حفظ السجل", "حفظ سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
     End Sub
     Private Sub SEARCHUSERS()
         On Error Resume Next
@@ -190,12 +193,12 @@ Public Class frmHouse2
         Dim Sqlconnection As New SqlConnection(constring3)
         Dim dataadapter As SqlDataAdapter
         Dim Dataset As New DataSet
-        Dim found As Object
+        found = False
         dataadapter = New SqlDataAdapter(sqlstring, Sqlconnection)
         dataadapter.SelectCommand.Parameters.Add("@B2", SqlDbType.NVarChar).Value = TEXT2.Text
         Dataset.Clear()
         dataadapter.Fill(Dataset, "THOUSE2")
-        ' The check matches tenant names exactly, as entered.
+        ' The check matches tenant names exactly, as entered; found stops the save.
         If Dataset.Tables(0).Rows.Count >= 1 Then
             MessageBox.Show("تم تسجيل بيانات المستخدم سابقاً", "تكرار بيانات مستخدم", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
             TEXT2.Focus()
@@ -259,13 +262,7 @@ Public Class frmHouse2
         SqlConnection1.Open()
         cmd.ExecuteNonQuery()
         SqlConnection1.Close()
-    End Sub
-    Private Sub TEXT1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TEXT5.KeyUp, TEXT4.KeyUp, TEXT3.KeyUp, TEXT2.KeyUp, TEXT9.KeyUp, TEXT8.KeyUp, TEXT7.KeyUp, TEXT6.KeyUp, TEXT1.KeyUp
-        On Error Resume Next
-        Select Case e.KeyCode
-            Case Keys.Enter
-                SendKeys.SendWait("{TAB}")
-        End Select
+        If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى تعديل السجل", "تعديل سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
     End Sub
     Private Sub DISPLAYTREEVIEW()
         On Error Resume Next
@@ -330,6 +327,8 @@ Public Class frmHouse2
             For i As Integer = 1 To sqlDBreader1.FieldCount - 1
                 If Not IsDBNull(sqlDBreader1(i)) Then
                     itm.SubItems.Add(CStr(sqlDBreader1(i)))
+                Else
+                    itm.SubItems.Add("")
                 End If
             Next
             ListView1.Items.Add(itm)
@@ -338,7 +337,8 @@ Public Class frmHouse2
     End Sub
     Private Sub ListView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.Click
         On Error Resume Next
-        BS.Position = Val(ListView1.SelectedIndices(0).ToString)
+        ' The list has no ORDER BY, so the row is found by its code, the last column.
+        BS.Position = BS.Find("B1", CInt(ListView1.SelectedItems(0).SubItems(10).Text))
     End Sub
     Private Sub PRINTBUTTON_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PRINTBUTTON.Click
         Dim frm As New frmPRINT

@@ -122,8 +122,8 @@ Public Class frmHouseMain
         If BACKUPTIME = "YES" And k = BACKUPCOMBO Then
             Timer3.Enabled = True
             MENU1006_Click(sender, e)
-        Else
-            ' Any tick that does not start a backup turns Timer3 off.
+        ElseIf BACKUPTIME <> "YES" Then
+            ' Timer3 stops only when the automatic backup is off; else it counts on to BACKUPCOMBO.
             Timer3.Enabled = False
         End If
         ' k counts Timer3 ticks, which the designer spaces 10 seconds apart.
@@ -185,6 +185,9 @@ Public Class frmHouseMain
         COMSAVE.Parameters.Add("@PATHFILE", SqlDbType.NVarChar, 255).Value = Application.StartupPath & "\BACKUPFOLDER\GALVETRA" & FILEBACKUP & ".dmp"
 
         COMSAVE.ExecuteNonQuery()
+        ' MENU1007 reads BACKUPFAILED, so the tables are not emptied without a backup.
+        BACKUPFAILED = Err.Number <> 0
+        If BACKUPFAILED Then MessageBox.Show("فشل البرنامج فى عمل نسخة احتياطية من قاعدة البيانات", "نسخة احتياطية", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
 
         SAVECON.Dispose()
 
@@ -197,11 +200,11 @@ Public Class frmHouseMain
                                            MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
         ' The backup runs before the answer is checked, so it happens on both Yes and No.
         MENU1006_Click(sender, e)
-        If FLAG5 = vbYes Then
+        If FLAG5 = vbYes And Not BACKUPFAILED Then
             Me.Cursor = Cursors.WaitCursor
             NEWFILE("THOUSE1")
             NEWFILE("THOUSE2")
-            SqlConnection1.Dispose()
+            SqlConnection1.Close()
             Me.Cursor = Cursors.Default
         Else
             MessageBox.Show("تم ايقاف العملية ", "ملف جديد", MessageBoxButtons.OK, MessageBoxIcon.Information, _
@@ -293,6 +296,7 @@ Public Class frmHouseMain
 
     Private MMM, SSS, HHH As Long
     Private k As Integer
+    Private BACKUPFAILED As Boolean
 
 End Class
 End Namespace

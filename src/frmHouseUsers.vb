@@ -11,8 +11,8 @@ Public Class frmHouseUsers
     Dim flag As Boolean = False
 
     Private Sub frmHouseUsers_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        SqlConnection1.Dispose()
-        End
+        ' SqlConnection1 is shared with the other screens, so it is closed, not disposed.
+        SqlConnection1.Close()
     End Sub
 
     Private Sub frmHouseUsers_Load(ByVal sender As Object, ByVal e As System.EventArgs) _
@@ -39,6 +39,8 @@ Public Class frmHouseUsers
 
     Private Sub RecordCount()
         On Error Resume Next
+        ' A stored record is shown again, so a refused save no longer stops EDITBUTTON.
+        flag = False
         Dim FirstRecord As Boolean = False
         Dim LastRecord As Boolean = False
         Dim TotalRecords As Integer = 0
@@ -191,6 +193,7 @@ Public Class frmHouseUsers
         SqlConnection1.Open()
         Cmd.ExecuteNonQuery()
         SqlConnection1.Close()
+        If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى حفظ السجل", "حفظ سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
 
     End Sub
 
@@ -284,11 +287,12 @@ Public Class frmHouseUsers
         SqlConnection1.Open()
         Cmd.ExecuteNonQuery()
         SqlConnection1.Close()
+        If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى تعديل السجل", "تعديل سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
     End Sub
 
     Private Sub frmUsers_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         On Error Resume Next
-        SqlConnection1.Dispose()
+        SqlConnection1.Close()
     End Sub
 End Class
 End Namespace
