@@ -14,6 +14,11 @@ Public Class DataScreenTests
         Return users
     End Function
 
+    ' The shared connection points at a database the server does not hold, as when HOUSEDB is gone.
+    Private Sub LoseTheDatabase()
+        SqlConnection1.ConnectionString = constring3.Replace("HOUSEDB", "GONEDB")
+    End Sub
+
     Private Sub FillUser(ByVal users As frmHouseUsers, ByVal name As String, ByVal password As String, ByVal confirmation As String)
         users.TEXT2.Text = name
         users.TEXT3.Text = password
@@ -52,17 +57,57 @@ Public Class DataScreenTests
     <Fact>
     Public Sub TheUsersScreenRefusesARepeatedNameAndAWrongConfirmation()
         Sql("DELETE FROM USERS WHERE USR1 > 1")
+        Sql("INSERT INTO USERS (USR1, USR2, USR3, USR4, USR5, USR6, USR7, USR8, USR9) VALUES (2, @p0, @p0, @p0, 0, 0, 0, 0, 0)", "omar")
         Dim users = OpenUsers()
         Dim messages As New List(Of String)
         Click(users.ADDBUTTON)
         FillUser(users, "admin", "x", "x")
         Click(users.SAVEBUTTON, messages:=messages)
+        ' After the refused save, an edit of a stored user goes through.
+        Click(users.LASTBUTTON)
+        users.CheckBox2.Checked = True
+        Click(users.EDITBUTTON)
+        Assert.Equal("1", Sql("SELECT USR6 FROM USERS WHERE USR1 = 2").Rows(0)(0).ToString())
         Click(users.ADDBUTTON)
         FillUser(users, "nour", "x", "y")
         Click(users.SAVEBUTTON, messages:=messages)
         Assert.Equal({"تم تسجيل بيانات المستخدم سابقاً", "من فضلك تأكد من صحة كلمة المرور"}, messages)
-        Assert.Equal(1, Sql("SELECT * FROM USERS").Rows.Count)
+        Assert.Equal(2, Sql("SELECT * FROM USERS").Rows.Count)
         users.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub TheUsersScreenReportsASaveOrAnEditThatFails()
+        Sql("DELETE FROM USERS WHERE USR1 > 1")
+        Dim users = OpenUsers()
+        Dim messages As New List(Of String)
+        Click(users.ADDBUTTON)
+        ' Another user saves under the same next code first.
+        Sql("INSERT INTO USERS (USR1, USR2) VALUES (2, @p0)", "other")
+        FillUser(users, "laila", "x", "x")
+        Click(users.SAVEBUTTON, messages:=messages)
+        LoseTheDatabase()
+        Click(users.EDITBUTTON, messages:=messages)
+        Assert.Equal({"فشل البرنامج فى حفظ السجل", "فشل البرنامج فى تعديل السجل"}, messages)
+        Assert.Equal("other", Sql("SELECT USR2 FROM USERS WHERE USR1 = 2").Rows(0)(0))
+        users.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheUsersScreenLeavesTheProgramAndTheOtherScreensWorking()
+        Sql("DELETE FROM THOUSE1")
+        BUTTON1 = True
+        Dim properties As New frmHouse1
+        properties.Show()
+        Dim users = OpenUsers()
+        users.Close()
+        Pump()
+        Assert.True(users.IsDisposed)
+        Click(properties.ADDBUTTON)
+        properties.TEXT2.Text = "Fadi"
+        Click(properties.SAVEBUTTON)
+        Assert.Equal("Fadi", Sql("SELECT A2 FROM THOUSE1 WHERE A1 = 1").Rows(0)(0))
+        properties.Close()
     End Sub
 
     <Fact>
@@ -114,6 +159,40 @@ Public Class DataScreenTests
     End Sub
 
     <Fact>
+    Public Sub ThePropertiesScreenRefusesARepeatedOwnerAndReportsFailures()
+        Sql("DELETE FROM THOUSE1")
+        Sql("INSERT INTO THOUSE1 (A1, A2) VALUES (1, @p0)", "Karim")
+        BUTTON1 = True : BUTTON2 = True : BUTTON3 = True
+        Dim properties As New frmHouse1
+        properties.Show()
+        Pump()
+        Dim messages As New List(Of String)
+        Click(properties.ADDBUTTON)
+        properties.TEXT2.Text = "Karim"
+        Click(properties.SAVEBUTTON, messages:=messages)
+        Click(properties.ADDBUTTON)
+        properties.TEXT1.Text = "x2"
+        properties.TEXT2.Text = "Mona"
+        Click(properties.SAVEBUTTON, messages:=messages)
+        properties.TEXT1.Text = "1x"
+        Click(properties.EDITBUTTON, messages:=messages)
+        LoseTheDatabase()
+        Click(properties.DELETEBUTTON, DialogResult.Yes, messages)
+        Assert.Equal({"تم تسجيل بيانات المستخدم سابقاً", "فشل البرنامج فى حفظ السجل", "فشل البرنامج فى تعديل السجل", "سبنم حذف السجل الحالى", "فشل البرنامج فى حذف السجل"}, messages)
+        Assert.Equal(1, Sql("SELECT * FROM THOUSE1").Rows.Count)
+        properties.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ClearDataWithoutAGroupBoxEmptiesEveryField()
+        Dim properties As New frmHouse1
+        For Each box In properties.Controls.OfType(Of TextBox)() : box.Text = "x" : Next
+        CLEARDATA(properties, Nothing)
+        Assert.All(properties.Controls.OfType(Of TextBox)(), Sub(box) Assert.Equal("", box.Text))
+        properties.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub TheTreeMovesToTheChosenOwnerWhenCodesHaveAGap()
         Sql("DELETE FROM THOUSE1")
         For Each code In {1, 3, 4}
@@ -154,6 +233,35 @@ Public Class DataScreenTests
 
         Click(rentals.DELETEBUTTON, DialogResult.Yes)
         Assert.Equal(0, Sql("SELECT * FROM THOUSE2").Rows.Count)
+        rentals.Close()
+    End Sub
+
+    <Fact>
+    Public Sub TheRentalsScreenKeepsItsListColumnsAndRefusesARepeatedTenant()
+        Sql("DELETE FROM THOUSE2")
+        Sql("INSERT INTO THOUSE2 (B1, B2, B3) VALUES (1, @p0, @p1)", "Hoda", "0100")
+        Sql("INSERT INTO THOUSE2 (B1, B2) VALUES (3, @p0)", "Salwa")
+        BUTTON1 = True : BUTTON2 = True : BUTTON3 = True
+        Dim rentals As New frmHouse2
+        rentals.Show()
+        Pump()
+        ' The empty columns keep their places: the tenant's phone and name stay under their headers.
+        Assert.Equal({"0100", "Hoda", "1"}, rentals.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Skip(8).Select(Function(item) item.Text))
+        rentals.TreeView1.SelectedNode = rentals.TreeView1.Nodes(1)
+        Pump()
+        Assert.Equal("3", rentals.TEXT1.Text)
+        Dim messages As New List(Of String)
+        Click(rentals.ADDBUTTON)
+        rentals.TEXT2.Text = "Hoda"
+        Click(rentals.SAVEBUTTON, messages:=messages)
+        Click(rentals.ADDBUTTON)
+        rentals.TEXT1.Text = "x4"
+        rentals.TEXT2.Text = "Nabil"
+        Click(rentals.SAVEBUTTON, messages:=messages)
+        rentals.TEXT1.Text = "3x"
+        Click(rentals.EDITBUTTON, messages:=messages)
+        Assert.Equal({"تم تسجيل بيانات المستخدم سابقاً", "فشل البرنامج فى حفظ السجل", "فشل البرنامج فى تعديل السجل"}, messages)
+        Assert.Equal(2, Sql("SELECT * FROM THOUSE2").Rows.Count)
         rentals.Close()
     End Sub
 End Class

@@ -44,6 +44,9 @@ Public Class MainWindowTests
     Public Sub NewFileEmptiesBothTablesOnYesAndKeepsThemOnNo()
         AddOneOfEach()
         Dim main = OpenMain()
+        BUTTON1 = True
+        Dim properties As New frmHouse1
+        properties.Show()
         Using answer As New MessageBoxAnswer(DialogResult.No)
             main.MENU1007.PerformClick()
             Assert.Equal("تم ايقاف العملية ", answer.Texts.Last())
@@ -56,7 +59,51 @@ Public Class MainWindowTests
         Assert.Equal(0, Sql("SELECT * FROM THOUSE1").Rows.Count)
         Assert.Equal(0, Sql("SELECT * FROM THOUSE2").Rows.Count)
         Assert.Equal(1L, RowsIn(Assert.Single(BackupFiles()), "THOUSE2"))
+        ' A screen left open still saves afterwards.
+        properties.ADDBUTTON.PerformClick()
+        properties.TEXT2.Text = "Rami"
+        properties.SAVEBUTTON.PerformClick()
+        Assert.Equal(1, Sql("SELECT * FROM THOUSE1 WHERE A2 = @p0", "Rami").Rows.Count)
+        properties.Close()
         main.Hide()
+    End Sub
+
+    <Fact>
+    Public Sub NewFileKeepsTheTablesWhenTheBackupFails()
+        AddOneOfEach()
+        Dim folder = Path.Combine(Application.StartupPath, "BACKUPFOLDER")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        File.WriteAllText(folder, "")
+        Try
+            Dim main = OpenMain()
+            Using answer As New MessageBoxAnswer(DialogResult.Yes)
+                main.MENU1007.PerformClick()
+                Assert.Equal({"فشل البرنامج فى عمل نسخة احتياطية من قاعدة البيانات", "تم ايقاف العملية "}, answer.Texts.Skip(1))
+            End Using
+            Assert.Equal(1, Sql("SELECT * FROM THOUSE1").Rows.Count)
+            Assert.Equal(1, Sql("SELECT * FROM THOUSE2").Rows.Count)
+            main.Hide()
+        Finally
+            File.Delete(folder)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheAutomaticBackupRunsWhenItsTickComes()
+        For Each old In BackupFiles() : File.Delete(old) : Next
+        mykey.SetValue("BACKUPTIME", "YES")
+        mykey.SetValue("BACKUPCOMBO", "2")
+        Try
+            Dim main = OpenMain()
+            ' Ticks come every 10 seconds; a shorter interval brings the third one sooner.
+            main.Timer3.Interval = 50
+            Pump(1500)
+            Assert.Single(BackupFiles())
+            main.Hide()
+        Finally
+            mykey.DeleteValue("BACKUPTIME")
+            mykey.DeleteValue("BACKUPCOMBO")
+        End Try
     End Sub
 
     <Fact>
