@@ -240,7 +240,9 @@ Public Class DataScreenTests
     Public Sub TheRentalsScreenKeepsItsListColumnsAndRefusesARepeatedTenant()
         Sql("DELETE FROM THOUSE2")
         Sql("INSERT INTO THOUSE2 (B1, B2, B3) VALUES (1, @p0, @p1)", "Hoda", "0100")
-        Sql("INSERT INTO THOUSE2 (B1, B2) VALUES (3, @p0)", "Salwa")
+        For Each code In {3, 4}
+            Sql("INSERT INTO THOUSE2 (B1, B2) VALUES (@p0, @p1)", code, "tenant" & code)
+        Next
         BUTTON1 = True : BUTTON2 = True : BUTTON3 = True
         Dim rentals As New frmHouse2
         rentals.Show()
@@ -261,7 +263,7 @@ Public Class DataScreenTests
         rentals.TEXT1.Text = "3x"
         Click(rentals.EDITBUTTON, messages:=messages)
         Assert.Equal({"تم تسجيل بيانات المستخدم سابقاً", "فشل البرنامج فى حفظ السجل", "فشل البرنامج فى تعديل السجل"}, messages)
-        Assert.Equal(2, Sql("SELECT * FROM THOUSE2").Rows.Count)
+        Assert.Equal(3, Sql("SELECT * FROM THOUSE2").Rows.Count)
         rentals.Close()
     End Sub
 End Class
