@@ -11,8 +11,7 @@ Public Class frmHouse1
 		' the label then reads "0 من 0".
 		On Error Resume Next
 		SqlConnection1.ConnectionString = constring3
-		' Constraints are off while the adapter fills the table and back on at 553 once the rows
-		' are in.
+		' Constraints are off while the adapter fills the table and back on once the rows are in.
 		ds.EnforceConstraints = False
 		SqlConnection1.Open()
 		Dim select_customers As String = "SELECT * FROM THOUSE1 ORDER BY A1"
