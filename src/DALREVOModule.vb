@@ -144,7 +144,7 @@ Module DALREVOModule
         adapter1.Dispose()    ' dispose the adapter object
         mycon2.Dispose()
     End Function
-    Public Sub ATTACHDATABASENAME(ByVal MYDBNAME As String, ByVal f1lepathprimary As String, ByVal f1lepathlog As String)
+    Public Sub ATTACHDATABASENAME(ByVal MYDBNAME As String, ByVal filepathprimary As String, ByVal filepathlog As String)
         'ATTACH SPECIFIED DATABASE WITH SERVER BUT THERE SHALL FILES FOR THAT DATABASE
         Dim r As Integer
 
@@ -160,8 +160,8 @@ Module DALREVOModule
             ' box, and the caller gets no result back.
             cmd.CommandText = "EXEC sp_attach_db @dbname, @filename1, @filename2"
             cmd.Parameters.AddWithValue("@dbname", MYDBNAME)
-            cmd.Parameters.AddWithValue("@filename1", f1lepathprimary)
-            cmd.Parameters.AddWithValue("@filename2", f1lepathlog)
+            cmd.Parameters.AddWithValue("@filename1", filepathprimary)
+            cmd.Parameters.AddWithValue("@filename2", filepathlog)
             cmd.ExecuteNonQuery()
             mycon2.Dispose()
             MessageBox.Show("تم انشاء اتصال  قاعدة البيانات 'HOUSEDB' بالسرفر ", "ATTCH DATABASE", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
@@ -308,27 +308,23 @@ Module DALREVOModule
     End Sub
 
     ''' <summary>
-    ''' An unrecognised CALSATRO2 matches no Case and returns an empty string.
+    ''' An unrecognised CURRENCY matches no Case and returns an empty string.
     ''' </summary>
-    Public Function CALSATRO(ByVal CALSATRO1 As Decimal, ByVal CALSATRO2 As String) As String
+    Public Function CALSATRO(ByVal AMOUNT As Decimal, ByVal CURRENCY As String) As String
         On Error Resume Next
-        '  CALSATRO1 IS NUMBER FOR LETTER
-        ' CALSATRO1 IS VALUE   CALSATRO2 Is currency
+        ' AMOUNT IS THE NUMBER TO WRITE IN LETTERS AND CURRENCY IS ITS CURRENCY
         ' the currency are as follow:
         ' egypt USA Weight
-        Dim xyear, mstr As String
+        Dim mstr As String
         Dim CUR01, CUR02 As String
         Dim CUR1, CUR2 As String
-        Dim ONE, Two As String
+        Dim ONE As String
         Dim SUB1, SUB2 As String
         Dim n As Decimal
         Dim nn As Decimal
         Dim XHAN1 As String
-        Dim XHAN2 As String
-        Dim CUR21 As String
         nn = 0
         n = 0
-        xyear = ""
         CUR01 = ""
         CUR02 = ""
         SUB1 = ""
@@ -336,25 +332,23 @@ Module DALREVOModule
         SUB2 = ""
         CUR2 = ""
         ONE = ""
-        Two = ""
         XHAN1 = ""
-        XHAN2 = ""
         mstr = ""
 
         ' this is for arabic currency
 
-        Select Case CALSATRO2
+        Select Case CURRENCY
             Case "EGYPT"
                 CUR01 = " جنيها "
                 CUR02 = " قرشا "
                 SUB1 = " قروش "
                 SUB2 = " جنيهات "
                 ' Abs drops the sign, so -12.50 is spelled the same as 12.50.
-                n = Int(Math.Abs(CALSATRO1))
+                n = Int(Math.Abs(AMOUNT))
                 ' Only the last two digits of the two-decimal form are kept as the fraction, so
                 ' 1234.56 gives nn = 56 and 0.05 gives nn = 5. Format rounds to two places first,
                 ' and any minus sign sits at the left, so it never reaches these digits.
-                nn = Val(Microsoft.VisualBasic.Right(Format(CALSATRO1, "000000000000.00"), 2))
+                nn = Val(Microsoft.VisualBasic.Right(Format(AMOUNT, "000000000000.00"), 2))
                 ONE = AmountWord(n)
                 XHAN1 = AmountWord(nn)
                 ' Later Ifs overwrite earlier ones, so the nn = 0 cases must stay last. Zero also
@@ -392,8 +386,8 @@ Module DALREVOModule
                 CUR1 = " دولار "
                 CUR2 = " سنتاً "
                 SUB2 = "سنتات"
-                n = Int(Math.Abs(CALSATRO1))
-                nn = Val(Microsoft.VisualBasic.Right(Format(CALSATRO1, "000000000000.00"), 2))
+                n = Int(Math.Abs(AMOUNT))
+                nn = Val(Microsoft.VisualBasic.Right(Format(AMOUNT, "000000000000.00"), 2))
                 ONE = AmountWord(n)
                 XHAN1 = AmountWord(nn)
                 If ONE <> "" And nn <= 2 Then
@@ -426,10 +420,10 @@ Module DALREVOModule
                 CUR1 = " طن "
                 CUR2 = " كيلو جرام "
                 SUB2 = "كيلو جرامات"
-                n = Int(Math.Abs(CALSATRO1))
+                n = Int(Math.Abs(AMOUNT))
                 ' Weight uses three decimals, so the fraction counts kilograms per tonne: 2.5
                 ' gives n = 2 and nn = 500.
-                nn = Val(Microsoft.VisualBasic.Right(Format(CALSATRO1, "000000000000.000"), 3))
+                nn = Val(Microsoft.VisualBasic.Right(Format(AMOUNT, "000000000000.000"), 3))
                 ONE = AmountWord(n)
                 XHAN1 = AmountWord(nn)
                 If ONE <> "" And nn <= 2 Then
