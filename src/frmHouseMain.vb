@@ -80,23 +80,21 @@ Public Class frmHouseMain
         On Error Resume Next
         Application.DoEvents()
 
-        HHH += 1
-        TSL1.Text = HHH
-        ' TSL1 is written before this check, so it shows 60 before HHH restarts at 1.
-        If HHH = 60 Then
+        SSS += 1
+        TSL1.Text = SSS
+        ' TSL1 is written before this check, so it shows 60 before SSS restarts at 1.
+        If SSS = 60 Then
             MMM += 1
-            HHH = 1
+            SSS = 1
             TSL2.Text = MMM
         End If
         If MMM = 60 Then
 
-            SSS += 1
+            HHH += 1
             MMM = 0
             TSL2.Text = MMM
-            TSL3.Text = SSS
+            TSL3.Text = HHH
         End If
-
-        Dim HCal As New System.Globalization.HijriCalendar
 
         Dim dtCurrent As DateTime
         dtCurrent = DateTime.Now
@@ -294,7 +292,7 @@ Public Class frmHouseMain
         MENU1015_Click(sender, e)
     End Sub
 
-    Private MMM, SSS, HHH As Long
+    Private MMM, HHH, SSS As Long
     Private k As Integer
     Private BACKUPFAILED As Boolean
 
