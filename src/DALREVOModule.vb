@@ -1,6 +1,5 @@
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
-Imports System.Data
 Imports Microsoft.Win32
 Imports CrystalDecisions.Shared
 Namespace House

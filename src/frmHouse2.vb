@@ -1,5 +1,4 @@
 Imports System.Data.SqlClient
-Imports CrystalDecisions.CrystalReports.Engine
 
 Namespace House
 Public Class frmHouse2
