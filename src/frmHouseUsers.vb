@@ -1,7 +1,3 @@
-Imports System
-Imports System.Data
-Imports System.Math
-Imports System.Data.Odbc
 Imports System.Data.SqlClient
 
 Namespace House
@@ -75,7 +71,6 @@ Public Class frmHouseUsers
         Select Case e.KeyCode
             Case Keys.Return
                 SendKeys.SendWait("{TAB}")
-            Case Else
         End Select
     End Sub
 
@@ -208,8 +203,7 @@ Public Class frmHouseUsers
         da.SelectCommand.Parameters.Add("@USR2", SqlDbType.NVarChar).Value = TEXT2.Text
         ds.Clear()
         da.Fill(ds, "USERS")
-        If ds.Tables(0).Rows.Count < 1 Then
-        Else
+        If ds.Tables(0).Rows.Count >= 1 Then
             MessageBox.Show("تم تسجيل بيانات المستخدم سابقاً", "تكرار بيانات مستخدم", MessageBoxButtons.OK, MessageBoxIcon.Error,
      MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
             TEXT2.Focus()
@@ -290,7 +284,7 @@ Public Class frmHouseUsers
         If Err.Number <> 0 Then MessageBox.Show("فشل البرنامج فى تعديل السجل", "تعديل سجل", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
     End Sub
 
-    Private Sub frmUsers_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frmHouseUsers_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
         On Error Resume Next
         SqlConnection1.Close()
     End Sub
