@@ -106,7 +106,7 @@ Public Class frmHouse1
 			.CommandText = SQLSTRING7
 			RESULT7 = .ExecuteScalar()
 		End With
-		TEXT1.Text = Val(RESULT7) + 1
+		TEXT1.Text = RESULT7 + 1
 		SqlConnection1.Close()
 	End Sub
 

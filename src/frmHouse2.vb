@@ -108,7 +108,7 @@ Public Class frmHouse2
             ' stays 0, which gives code 1.
             maxcod = .ExecuteScalar
         End With
-        TEXT1.Text = Val(maxcod) + 1
+        TEXT1.Text = maxcod + 1
         SqlConnection1.Close()
     End Sub
     Private Sub DELETEBUTTON_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DELETEBUTTON.Click

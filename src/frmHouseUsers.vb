@@ -106,7 +106,7 @@ Public Class frmHouseUsers
             .CommandText = sql
             CUR_ID = .ExecuteScalar
         End With
-        TEXT1.Text = Val(CUR_ID) + 1
+        TEXT1.Text = CUR_ID + 1
         SqlConnection1.Close()
     End Sub
 
