@@ -203,7 +203,8 @@ Public Class frmHouseUsers
         da.SelectCommand.Parameters.Add("@USR2", SqlDbType.NVarChar).Value = TEXT2.Text
         ds.Clear()
         da.Fill(ds, "USERS")
-        If ds.Tables(0).Rows.Count >= 1 Then
+        If ds.Tables(0).Rows.Count < 1 Then
+        Else
             MessageBox.Show("تم تسجيل بيانات المستخدم سابقاً", "تكرار بيانات مستخدم", MessageBoxButtons.OK, MessageBoxIcon.Error,
      MessageBoxDefaultButton.Button2, MessageBoxOptions.RtlReading)
             TEXT2.Focus()
