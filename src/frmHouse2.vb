@@ -215,8 +215,8 @@ Public Class frmHouse2
             .TEXT3.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B3").ToString
             .TEXT4.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B4").ToString
             .TEXT5.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B5").ToString
-            .TEXT6.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B6").ToString
-            .TEXT7.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B7").ToString
+            .TEXT6.Value = ds.Tables("THOUSE2").Rows(BS.Position)("B6")
+            .TEXT7.Value = ds.Tables("THOUSE2").Rows(BS.Position)("B7")
             .TEXT8.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B8").ToString
             .TEXT9.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B9").ToString
             .TEXT10.Text = ds.Tables("THOUSE2").Rows(BS.Position)("B10").ToString

@@ -223,16 +223,31 @@ Public Class DataScreenTests
         Click(rentals.SAVEBUTTON)
         Assert.Equal(New DateTime(2026, 3, 1), Sql("SELECT B6 FROM THOUSE2 WHERE B1 = 1").Rows(0)(0))
         Assert.Equal(New DateTime(2027, 2, 28), rentals.TEXT7.Value.Date)
+        Click(rentals.ADDBUTTON)
+        rentals.TEXT2.Text = "Hany"
+        rentals.TEXT6.Value = New DateTime(2026, 12, 15)
+        rentals.TEXT7.Value = New DateTime(2026, 12, 17)
+        Click(rentals.SAVEBUTTON)
+
+        ' Moving between records shows each record's own dates.
+        Click(rentals.FIRSTBUTTON)
+        Assert.Equal({New DateTime(2026, 3, 1), New DateTime(2027, 2, 28)}, {rentals.TEXT6.Value.Date, rentals.TEXT7.Value.Date})
+        Click(rentals.LASTBUTTON)
+        Assert.Equal({New DateTime(2026, 12, 15), New DateTime(2026, 12, 17)}, {rentals.TEXT6.Value.Date, rentals.TEXT7.Value.Date})
 
         ' The main window's clock sets this culture on every tick.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("ar-EG")
+        rentals.TEXT5.Text = "950"
+        Click(rentals.EDITBUTTON)
+        Assert.Equal(New Object() {"950", New DateTime(2026, 12, 15), New DateTime(2026, 12, 17)}, Sql("SELECT B5, B6, B7 FROM THOUSE2 WHERE B1 = 2").Rows(0).ItemArray)
+        Click(rentals.FIRSTBUTTON)
         rentals.TEXT7.Value = New DateTime(2027, 8, 31)
         Click(rentals.EDITBUTTON)
         Assert.Equal(New DateTime(2027, 8, 31), Sql("SELECT B7 FROM THOUSE2 WHERE B1 = 1").Rows(0)(0))
         Assert.Equal(New DateTime(2026, 3, 1), rentals.TEXT6.Value.Date)
 
         Click(rentals.DELETEBUTTON, DialogResult.Yes)
-        Assert.Equal(0, Sql("SELECT * FROM THOUSE2").Rows.Count)
+        Assert.Equal(1, Sql("SELECT * FROM THOUSE2").Rows.Count)
         rentals.Close()
     End Sub
 
