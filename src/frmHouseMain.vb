@@ -241,6 +241,7 @@ Public Class frmHouseMain
 
     Private Sub MENU1015_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MENU1015.Click
         On Error Resume Next
+        NotifyIcon1.Visible = False
         Me.Dispose()
         Dim frmO As New frmHouseLogin
         frmO.Show()

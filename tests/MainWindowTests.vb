@@ -161,6 +161,8 @@ Public Class MainWindowTests
         main.MENU1015.PerformClick()
         Pump()
         Assert.True(main.IsDisposed)
+        ' A visible tray icon stays in the tray after its window is disposed.
+        Assert.False(main.NotifyIcon1.Visible)
         Dim login = OpenForm(Of frmHouseLogin)()
         login.TEXT1.Text = "admin"
         login.TEXT2.Text = "admin"
